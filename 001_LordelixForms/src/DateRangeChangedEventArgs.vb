@@ -33,3 +33,5 @@ Public Class DateRangeChangedEventArgs
     End Sub
 
 End Class
+
+Public Delegate Sub DateRangeChangedDelegate(ByVal sender As Object, ByVal e As DateRangeChangedEventArgs)
