@@ -12,6 +12,11 @@ Public Class IntervalSchedule : Inherits Schedule
         MyBase.New("IntervalSchedule", Now.AddSeconds(60), ScheduleType.Interval)
     End Sub
 
+    Sub New(ByVal name As String, ByVal startTime As DateTime, ByVal secs As Integer)
+        MyBase.New(name, startTime, ScheduleType.Interval)
+        Interval = secs
+    End Sub
+
     Sub New(ByVal name As String,
             ByVal startTime As DateTime,
             ByVal secs As Integer,

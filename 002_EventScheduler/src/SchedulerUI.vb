@@ -169,7 +169,7 @@ Public Class SchedulerUI
         ShowPanel(panelTasks)
     End Sub
 
-    Private Sub dtBeginValidTime_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub dtBeginValidTime_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtBeginValidTime.ValueChanged
         If dtBeginValidTime.Checked Then
             dtEndValidTime.Enabled = True
         Else
@@ -179,7 +179,7 @@ Public Class SchedulerUI
 
     Private Sub cmbType_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbType.SelectedIndexChanged
         Select Case CType(cmbType.SelectedIndex, ScheduleType)
-            Case ScheduleType.OneTime, ScheduleType.Weekly, ScheduleType.Monthly
+            Case ScheduleType.RunOnce, ScheduleType.Weekly, ScheduleType.Monthly
                 chklstSelectedDays.Enabled = False
                 dtBeginValidTime.Enabled = False
                 dtEndValidTime.Enabled = False
@@ -226,7 +226,7 @@ Public Class SchedulerUI
                 SelectedSchedule = Nothing
             End If
             Select Case CType(cmbType.SelectedIndex, ScheduleType)
-                Case ScheduleType.OneTime
+                Case ScheduleType.RunOnce
                     sc = New OneTimeSchedule(txtName.Text, dtStartTime.Value)
                 Case ScheduleType.Interval
                     If dtBeginValidTime.Checked Then
@@ -325,13 +325,13 @@ Public Class SchedulerUI
             For Each ap As ActionParameter In actions
                 .Item.Add(ap.Name, ap.Value, False, category, "", True)
                 Select Case ap.Type
-                    Case ActionParameterType.Passwd
+                    Case ActionParameterType.PasswordActionParameter
                         .Item(.Item.Count - 1).IsPassword = True
-                    Case ActionParameterType.Multiline
+                    Case ActionParameterType.MultiLineActionParameter
                         .Item(.Item.Count - 1).CustomEditor = New System.ComponentModel.Design.MultilineStringEditor
-                    Case ActionParameterType.Folder
+                    Case ActionParameterType.BrowseForFolderActionParameter
                         .Item(.Item.Count - 1).UseFolderBrowser = True
-                    Case ActionParameterType.File
+                    Case ActionParameterType.BrowseForFileActionParameter
                         .Item(.Item.Count - 1).UseFileNameBrowser = True
                 End Select
             Next
