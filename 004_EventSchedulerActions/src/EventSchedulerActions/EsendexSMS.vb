@@ -12,11 +12,11 @@ Public Class EsendexSMS
     ''' Reordering them breaks that mapping.
     ''' </summary>
     Protected DefaultParameters() As ActionParameter = _
-            {New ActionParameter("Mobile", "", ActionParameterType.Text), _
-            New ActionParameter("Message", "", ActionParameterType.MultiText), _
-             New ActionParameter("Esendex Username", "", ActionParameterType.Text), _
-             New ActionParameter("Esendex Password", "", ActionParameterType.Password), _
-              New ActionParameter("Esendex Account", "", ActionParameterType.Text)}
+            {New ActionParameter("Mobile", "", ActionParameterType.NormalActionParameter), _
+            New ActionParameter("Message", "", ActionParameterType.MultiLineActionParameter), _
+             New ActionParameter("Esendex Username", "", ActionParameterType.NormalActionParameter), _
+             New ActionParameter("Esendex Password", "", ActionParameterType.PasswordActionParameter), _
+              New ActionParameter("Esendex Account", "", ActionParameterType.NormalActionParameter)}
 
     Public Overloads ReadOnly Property ActionParameters() As ActionParameter() Implements IActionable.ActionParameters
         Get

@@ -13,9 +13,9 @@ Public Class ExecuteSQL
     ''' ActionRun reads these by position: 0 provider, 1 connection string, 2 SQL command.
     ''' </summary>
     Protected DefaultParameters() As ActionParameter = _
-            {New ActionParameter("Provider", "System.Data.SqlClient", ActionParameterType.Text), _
-             New ActionParameter("Connection String", "Data Source=.\SQLExpress;Integrated Security=True;Initial Catalog=Database", ActionParameterType.MultiText), _
-             New ActionParameter("SQL Command", "", ActionParameterType.MultiText)}
+            {New ActionParameter("Provider", "System.Data.SqlClient", ActionParameterType.NormalActionParameter), _
+             New ActionParameter("Connection String", "Data Source=.\SQLExpress;Integrated Security=True;Initial Catalog=Database", ActionParameterType.MultiLineActionParameter), _
+             New ActionParameter("SQL Command", "", ActionParameterType.MultiLineActionParameter)}
 
     Public Overloads ReadOnly Property ActionParameters() As ActionParameter() Implements IActionable.ActionParameters
         Get

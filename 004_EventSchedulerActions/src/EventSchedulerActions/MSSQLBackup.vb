@@ -15,10 +15,10 @@ Public Class MSSQLBackup
     ''' position: 0 server, 1 database, 2 folder, 3 days.
     ''' </summary>
     Protected Shared DefaultParameters() As ActionParameter = _
-            {New ActionParameter("Server", ".\SQLExpress", ActionParameterType.Text), _
-             New ActionParameter("Database", "", ActionParameterType.Text), _
-             New ActionParameter("Backup Folder", "C:\Backup\", ActionParameterType.Folder), _
-             New ActionParameter("Delete backups older than (days)", 6, ActionParameterType.Text)}
+            {New ActionParameter("Server", ".\SQLExpress", ActionParameterType.NormalActionParameter), _
+             New ActionParameter("Database", "", ActionParameterType.NormalActionParameter), _
+             New ActionParameter("Backup Folder", "C:\Backup\", ActionParameterType.BrowseForFolderActionParameter), _
+             New ActionParameter("Delete backups older than (days)", 6, ActionParameterType.NormalActionParameter)}
 
     Public Sub ActionRun(ByVal s As Schedule) Implements IActionable.ActionRun
         Dim ActionLogHeader As String = ActionText & " executed by schedule """ & s.Name & """ at " & Now.ToLongTimeString

@@ -13,8 +13,8 @@ Public Class MSSQLShrink
     ''' ActionRun reads these by position: 0 server, 1 database.
     ''' </summary>
     Protected Shared DefaultParameters() As ActionParameter = _
-            {New ActionParameter("Server", ".\SQLExpress", ActionParameterType.Text), _
-             New ActionParameter("Database", "", ActionParameterType.Text)}
+            {New ActionParameter("Server", ".\SQLExpress", ActionParameterType.NormalActionParameter), _
+             New ActionParameter("Database", "", ActionParameterType.NormalActionParameter)}
 
     Public Sub ActionRun(ByVal s As Schedule) Implements IActionable.ActionRun
         Dim ActionLogHeader As String = ActionText & " executed by schedule """ & s.Name & """ at " & Now.ToLongTimeString
