@@ -111,7 +111,7 @@ public class SQLAgent : ServiceBase
 	protected override void OnStart(string[] args)
 	{
         EventScheduler.Scheduler.Filename = SettingsPath;
-        EventScheduler.Scheduler.WorkingMode = EventScheduler.SchedulerWorkingMode.FrontendBackendAsEnumerable;
+        EventScheduler.Scheduler.WorkingMode = EventScheduler.SchedulerWorkingMode.Scheduling;
         Log.WriteEntry("Start getting plugin...", System.Diagnostics.EventLogEntryType.Warning);
         System.Diagnostics.EventLog tmpLog = Log;
         EventScheduler.Scheduler.GetPlugins(ref tmpLog); 
