@@ -7,6 +7,7 @@ using EventScheduler;
 using Xunit;
 
 /// <summary>The service, driven through its own handlers as the service host calls them.</summary>
+[Collection("Scheduler")]
 public class SQLAgentTests : IDisposable
 {
     class Agent : SQLAgent
