@@ -38,10 +38,14 @@ public class SQLAgentTests : IDisposable
 
     string[] Entries() => log.Entries.Cast<EventLogEntry>().Select(e => e.EntryType + " " + e.Message).ToArray();
 
+    /// <summary>Waits for an entry that the service writes on its timer's thread; an entry being written can't be read yet.</summary>
     bool WaitForEntry(Func<string, bool> match)
     {
         for (int i = 0; i < 100; i++, Thread.Sleep(50))
-            if (Entries().Any(match)) return true;
+        {
+            try { if (Entries().Any(match)) return true; }
+            catch (NullReferenceException) { }
+        }
         return false;
     }
 
