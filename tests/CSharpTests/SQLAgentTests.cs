@@ -18,6 +18,10 @@ public class SQLAgentTests : IDisposable
         public void Command(CustomCommand command) => OnCustomCommand((int)command);
     }
 
+    /// <summary>This machine's PostgreSQL through ODBC, as the PostgreSQL environment names it.</summary>
+    internal static readonly string OdbcConnection = "Driver={PostgreSQL Unicode};Server=127.0.0.1;Port=5432;Database=" + Environment.GetEnvironmentVariable("PGDATABASE") +
+        ";Uid=" + Environment.GetEnvironmentVariable("PGUSER") + ";Pwd=" + Environment.GetEnvironmentVariable("PGPASSWORD") + ";";
+
     readonly string folder = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName;
     readonly string schedules;
     readonly EventLog log;
@@ -58,8 +62,7 @@ public class SQLAgentTests : IDisposable
         sc.Action = Array.FindIndex(Scheduler.Actions, a => a.ActionText == "SQL Command");
         sc.ActionParameters = Scheduler.Actions[sc.Action].ActionParameters;
         sc.ActionParameters[0].Value = "System.Data.Odbc";
-        sc.ActionParameters[1].Value = "Driver={PostgreSQL Unicode};Server=127.0.0.1;Port=5432;Database=" + Environment.GetEnvironmentVariable("PGDATABASE") +
-            ";Uid=" + Environment.GetEnvironmentVariable("PGUSER") + ";Pwd=" + Environment.GetEnvironmentVariable("PGPASSWORD") + ";";
+        sc.ActionParameters[1].Value = OdbcConnection;
         sc.ActionParameters[2].Value = "SELECT 1";
         Scheduler.Clear();
         Scheduler.Filename = schedules;

@@ -97,8 +97,7 @@ public class SchedulerConfigTests : IDisposable
             combo("cmbAction").SelectedIndex = Array.FindIndex(Scheduler.Actions, a => a.ActionText == "SQL Command");
             var parameters = (ActionParameter[])Member(screen, "m_action_parameters");
             parameters[0].Value = "System.Data.Odbc";
-            parameters[1].Value = "Driver={PostgreSQL Unicode};Server=127.0.0.1;Port=5432;Database=" + Environment.GetEnvironmentVariable("PGDATABASE") +
-                ";Uid=" + Environment.GetEnvironmentVariable("PGUSER") + ";Pwd=" + Environment.GetEnvironmentVariable("PGPASSWORD") + ";";
+            parameters[1].Value = SQLAgentTests.OdbcConnection;
             parameters[2].Value = "SELECT 1";
         });
         Assert.StartsWith("sql|Daily||", Row(screen, "sql"));
