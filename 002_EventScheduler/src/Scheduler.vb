@@ -124,7 +124,8 @@ Public NotInheritable Class Scheduler
 
     ''' <summary>
     ''' Adds the schedules of the file, each hooked to its action and post-action, with the next
-    ''' run times that were missed refreshed. False when the file is missing.
+    ''' run times that were missed refreshed; a run-once schedule still ahead is kept as saved.
+    ''' False when the file is missing.
     ''' </summary>
     Public Shared Function LoadXml() As Boolean
         If Not File.Exists(Filename) Then Return False
@@ -135,7 +136,7 @@ Public NotInheritable Class Scheduler
         For Each sc As Schedule In loaded
             AddHandler sc.OnRunAction, AddressOf Actions(sc.Action).ActionRun
             AddHandler sc.OnRunPostAction, AddressOf PostActions(sc.PostAction).ActionRun
-            sc.CalculateNextInvokeTime(True)
+            If sc.Type <> ScheduleType.RunOnce OrElse sc.NextInvokeTime < Now Then sc.CalculateNextInvokeTime(True)
             AddSchedule(sc, True)
         Next
         Return True

@@ -112,11 +112,13 @@ Public Class SchedulerTests
             sc.LastInvokeTime = Date.Today.AddHours(-3)
             Scheduler.AddSchedule(Hooked(sc), False)
             Scheduler.AddSchedule(Hooked(New MonthlySchedule("monthly", Date.Today.AddDays(2))), False)
+            Dim once As New OneTimeSchedule("once", Date.Now.AddMinutes(5))
+            Scheduler.AddSchedule(Hooked(once), False)
             Scheduler.SaveXml()
             Scheduler.Clear()
             Assert.True(Scheduler.LoadXml())
 
-            Assert.Equal(2, Scheduler.Count)
+            Assert.Equal(3, Scheduler.Count)
             Dim loaded As Schedule = Scheduler.GetSchedule("every")
             Assert.IsType(Of IntervalSchedule)(loaded)
             Assert.Equal(ScheduleType.Interval, loaded.Type)
@@ -128,6 +130,8 @@ Public Class SchedulerTests
             Assert.Equal(sc.WeekDays, loaded.WeekDays)
             Assert.Equal("P: post", ActionParameter.ArrayToString(loaded.PostActionParameters))
             Assert.Equal(ScheduleType.Monthly, Scheduler.GetSchedule("monthly").Type)
+            Assert.Equal(once.NextInvokeTime, Scheduler.GetSchedule("once").NextInvokeTime)
+            Assert.Equal(Nothing, Scheduler.GetSchedule("once").LastInvokeTime)
 
             loaded.RunAction()
             Assert.Equal({"every:P: action:", "every:P: post:result of every"}, RecordingAction.Runs)
