@@ -13,7 +13,7 @@ Public MustInherit Class ActionBase
             Dim sMessage As String = sType & ": [" & Message & "]"
             ' Without a log, Error entries throw and all other types go to debug output only.
             If entryType.CompareTo(System.Diagnostics.EventLogEntryType.Error) = 0 Then Throw New Exception(sMessage)
-            System.Diagnostics.Debug.WriteLine(entryType.ToString & ": " & sMessage)
+            System.Diagnostics.Debug.WriteLine(sMessage)
         End If
     End Sub
 

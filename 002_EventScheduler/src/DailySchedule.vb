@@ -26,9 +26,9 @@ Public Class DailySchedule : Inherits Schedule
             m_nextTime = Now.Date.Add(m_startTime.TimeOfDay).AddDays(1)
         Else
             If m_nextTime < Now Then
-                ' Example with start 09:00: a missed next time at 10:00 goes to tomorrow
-                ' 09:00, one at 08:00 goes to today 09:00.
-                If m_nextTime.TimeOfDay > m_startTime.TimeOfDay Then
+                ' Example with start 09:00: a missed time refreshed at 10:00 goes to tomorrow
+                ' 09:00, one refreshed at 08:00 goes to today 09:00.
+                If Now.TimeOfDay > m_startTime.TimeOfDay Then
                     m_nextTime = Now.Date.Add(m_startTime.TimeOfDay).AddDays(1)
                 Else
                     m_nextTime = Now.Date.Add(m_startTime.TimeOfDay)

@@ -42,11 +42,12 @@ Public Class ScheduleTests
 
     <Fact>
     Public Sub Daily_MissedTimeGoesToTheNextStartTimeOnAnAllowedDay()
-        Dim sc As New DailySchedule("d", Date.Today.AddHours(9))
-        sc.NextInvokeTime = Date.Today.AddDays(-2).AddHours(10)
+        Dim sc As New DailySchedule("d", Date.Today)
+        sc.NextInvokeTime = Date.Today.AddDays(-2)
         sc.CalculateNextInvokeTime(True)
-        Assert.Equal(Date.Today.AddDays(1).AddHours(9), sc.NextInvokeTime)
+        Assert.Equal(Date.Today.AddDays(1), sc.NextInvokeTime)
 
+        sc.StartTime = Date.Today.AddHours(9)
         sc.NextInvokeTime = Date.Today.AddDays(-2).AddHours(8)
         sc.WeekDays = New Boolean(6) {}
         sc.WeekDays(Date.Today.AddDays(3).DayOfWeek) = True
