@@ -125,6 +125,9 @@ Public Class ActionTests
         Assert.Contains("PostgreSQL database dump", File.ReadAllText(backup))
         Assert.DoesNotContain(Entries(), Function(e) e.StartsWith("Error"))
         Directory.Delete(folder, True)
+
+        Run("SQL Server Backup", {".\SQLExpress", Database, Nothing, 6})
+        Assert.Contains(Entries(), Function(e) e.StartsWith("Error Backup of " & Database & "@.\SQLExpress failed"))
     End Sub
 
     <Fact>

@@ -33,9 +33,11 @@ Public Class ExecuteSQL
             If Res.Result Then
                 Dim DT As New DataTable("QueryResults")
                 DT.Clear()
-                ' Load consumes the reader. Because it was opened with CloseConnection, closing it
-                ' also closes the connection.
-                DT.Load(Res.DataReader)
+                ' Load consumes the reader, which is closed even when Load throws. Because it was
+                ' opened with CloseConnection, closing it also closes the connection.
+                Using Res.DataReader
+                    DT.Load(Res.DataReader)
+                End Using
                 ' This is kept on the schedule so a post-action can use it, such as the SMS
                 ' "[RESULTSET]" token. On failure the previous ActionResult is left unchanged.
                 s.ActionResult = DT
@@ -77,11 +79,12 @@ Public Class ExecuteSQL
         ' Starts out as a failure. Result becomes True only once ExecuteReader has returned, and
         ' Message stays Nothing on success.
         Dim QueryRes As New QueryResult(False)
+        Dim Connection As DbConnection = Nothing
         Try
             ' ProviderName must be a registered invariant name. An unknown name throws and ends up
             ' in Message.
             Dim Factory As DbProviderFactory = System.Data.Common.DbProviderFactories.GetFactory(ProviderName)
-            Dim Connection As DbConnection = Factory.CreateConnection()
+            Connection = Factory.CreateConnection()
             Dim Command As DbCommand = Factory.CreateCommand()
             Connection.ConnectionString = ConnectionString
             Command.Connection = Connection
@@ -95,6 +98,8 @@ Public Class ExecuteSQL
             QueryRes.DataReader = Command.ExecuteReader(CommandBehavior.CloseConnection)
             QueryRes.Result = True
         Catch ex As Exception
+            ' A connection that opened is closed here, as no reader will close it.
+            If Connection IsNot Nothing Then Connection.Close()
             QueryRes.Message = ex.Message
         End Try
         Return QueryRes

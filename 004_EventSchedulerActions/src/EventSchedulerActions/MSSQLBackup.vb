@@ -67,7 +67,7 @@ Public Class MSSQLBackup
             bk.Devices.AddDevice(BackupFile, Smo.DeviceType.File)
             bk.SqlBackup(sv)
         Catch ex As Exception
-            WriteLogEntry("Backup of " & DatabaseName & "@" & ServerName & " failed at " & TimeOfDay & " [" & ex.InnerException.Message & "]", EventLogEntryType.Error)
+            WriteLogEntry("Backup of " & DatabaseName & "@" & ServerName & " failed at " & TimeOfDay & " [" & If(ex.InnerException, ex).Message & "]", EventLogEntryType.Error)
         End Try
     End Sub
 

@@ -65,7 +65,7 @@ Public Class MSSQLShrink
                 End If
             Next
         Catch ex As Exception
-            WriteLogEntry("Shrink of " & DatabaseName & "@" & ServerName & " failed at " & TimeOfDay & " [" & ex.InnerException.Message & "]", EventLogEntryType.Error)
+            WriteLogEntry("Shrink of " & DatabaseName & "@" & ServerName & " failed at " & TimeOfDay & " [" & If(ex.InnerException, ex).Message & "]", EventLogEntryType.Error)
         End Try
         Return False
     End Function
