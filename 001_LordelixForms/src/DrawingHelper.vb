@@ -25,7 +25,7 @@ Friend Class DrawingHelper
 		Dim height As Single = rect.Height
         ' Keep radius at most half the shorter side; otherwise the straight segments run backwards
         ' and the arcs overlap.
-        Dim radius As Integer = cornerradius
+        Dim radius As Integer = CInt(Math.Min(cornerradius, Math.Floor(Math.Min(width, height) / 2)))
 
 		path.StartFigure()
         ' Corner is tested as a bit set, so any combination of corners can be rounded in one call.

@@ -31,6 +31,7 @@ Public Class EasyUDP
 	<System.Diagnostics.DebuggerNonUserCode()>
 	Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
 		Try
+			If disposing Then [Stop]()
 			If disposing AndAlso components IsNot Nothing Then
 				components.Dispose()
 			End If
@@ -154,20 +155,23 @@ Public Class EasyUDP
 		closing = True
 		' Close the UDP client
 		If Not oUDPClient Is Nothing Then oUDPClient.Close()
-		' Kill the receive thread
-		If Not oThreadReceive Is Nothing Then oThreadReceive.Abort()
+		' Kill the receive thread, unless Stop is called from its own DataArrival handler
+		If Not oThreadReceive Is Nothing AndAlso oThreadReceive IsNot System.Threading.Thread.CurrentThread Then oThreadReceive.Abort()
 	End Sub
 
 	' Receive datagrams from the remote host
 	Private Sub Receive()
+		Dim received As Boolean = False
 		Try
 			Try
 				oUDPClient.Client.Blocking = True
 				'set up an object to be used to get the ip of the
 				'client that deliveres data to this server
 				'useful for replying to the client
-				aData = oUDPClient.Receive(AnyClient)
+				Dim client As System.Net.IPEndPoint = AnyClient
+				aData = oUDPClient.Receive(client)
 				iBytesReceived = aData.Length
+				received = True
 
 			Catch ex As System.Net.Sockets.SocketException
 				System.Threading.Thread.Sleep(100)
@@ -177,15 +181,15 @@ Public Class EasyUDP
 
 			End Try
 
+			If received Then
+				RaiseEvent DataArrival()
+			End If
 		Finally
-			' Each datagram is received on its own thread. The next listener is started before the
-			' event fires and also after errors, unless closing is set.
+			' Each datagram is received on its own thread. The next listener is started once the
+			' event has been handled, so Message still holds this datagram in the handler, and also
+			' after errors, unless closing is set.
 			InitializeThread()
 		End Try
-
-		If Not aData Is Nothing Then
-			RaiseEvent DataArrival()
-		End If
 	End Sub
 
 	'Initialize the receiver thread

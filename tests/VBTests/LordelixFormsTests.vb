@@ -52,6 +52,36 @@ Public Class LordelixFormsTests
     End Sub
 
     <Fact>
+    Public Sub EasyUDP_EachHandlerReadsItsOwnDatagramFromAnyPortUntilDisposed()
+        Dim container As New Container
+        Dim udp As New EasyUDP(container) With {.LocalPort = 47612}
+        Dim messages As New List(Of String)
+        AddHandler udp.DataArrival, Sub()
+                                        Thread.Sleep(200)
+                                        SyncLock messages
+                                            messages.Add(System.Text.Encoding.ASCII.GetString(udp.Message))
+                                        End SyncLock
+                                    End Sub
+        udp.Start()
+        Using client As New System.Net.Sockets.UdpClient
+            For Each text As String In {"one", "two"}
+                client.Send(System.Text.Encoding.ASCII.GetBytes(text), text.Length, "127.0.0.1", 47612)
+            Next
+            For i As Integer = 1 To 50
+                If messages.Count >= 2 Then Exit For
+                Thread.Sleep(100)
+            Next
+            Assert.Equal({"one", "two"}, messages)
+            Assert.Equal(47612, udp.LocalPort)
+
+            container.Dispose()
+            client.Send({1}, 1, "127.0.0.1", 47612)
+            Thread.Sleep(500)
+            Assert.Equal(2, messages.Count)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DrawingHelper_RoundedRectRoundsOnlyTheGivenCorners()
         Dim square As PointF() = DrawingHelper.RoundedRect(0, 0, 100, 40, 5, 0).PathPoints
         Assert.Contains(New PointF(0, 0), square)
