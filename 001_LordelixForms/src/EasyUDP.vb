@@ -153,10 +153,11 @@ Public Class EasyUDP
 		' closing is set before Close so that the failing Receive does not start another listener
 		' thread.
 		closing = True
+		' Kill the receive thread, unless Stop is called from its own DataArrival handler. It goes
+		' before Close: under Mono, aborting a Receive that Close is waking can crash the runtime.
+		If Not oThreadReceive Is Nothing AndAlso oThreadReceive IsNot System.Threading.Thread.CurrentThread Then oThreadReceive.Abort()
 		' Close the UDP client
 		If Not oUDPClient Is Nothing Then oUDPClient.Close()
-		' Kill the receive thread, unless Stop is called from its own DataArrival handler
-		If Not oThreadReceive Is Nothing AndAlso oThreadReceive IsNot System.Threading.Thread.CurrentThread Then oThreadReceive.Abort()
 	End Sub
 
 	' Receive datagrams from the remote host
