@@ -1,4 +1,3 @@
-using Microsoft.VisualBasic.CompilerServices;
 using System;
 using System.Collections.Generic;
 using System.ComponentModel;
@@ -55,20 +54,11 @@ public class ProjectInstaller : Installer
 
 	public override void Install(System.Collections.IDictionary stateSaver)
 	{
-		string ParameterValue = this.Context.Parameters["SERVICENAME"];
-		this.ServiceInstaller1.ServicesDependedOn = new string[]{ParameterValue};
+		this.ServiceInstaller1.ServicesDependedOn = new string[]{this.Context.Parameters["SERVICENAME"]};
 		base.Install(stateSaver);
 	}
 
 	private void ServiceInstaller1_Committing(object sender, System.Configuration.Install.InstallEventArgs e)
 	{
-		try
-		{
-		}
-		catch (Exception ex)
-		{
-			ProjectData.SetProjectError(ex);
-			ProjectData.ClearProjectError();
-		}
 	}
 }

@@ -1,5 +1,3 @@
-using Microsoft.VisualBasic;
-using Microsoft.VisualBasic.CompilerServices;
 using System;
 using System.Configuration.Install;
 using System.Diagnostics;
@@ -60,19 +58,14 @@ public class SQLAgent : ServiceBase
 	}
 
 
-	protected void SetLog4AllActions(ref EventScheduler.IActionable[] actionList)
+	protected void SetLog4AllActions(EventScheduler.IActionable[] actionList)
 	{
-		EventScheduler.IActionable itemdata;
-		foreach (EventScheduler.IActionable crosscast in actionList)
+		foreach (EventScheduler.IActionable actionable in actionList)
 		{
-            itemdata = crosscast;
-            if (itemdata is EventScheduler.ActionBase){
-                EventScheduler.ActionBase action = (EventScheduler.ActionBase)itemdata;
-                System.Diagnostics.EventLog tmpLog = Log;
-                action.SetEventLog(ref tmpLog);
-                Log = tmpLog;
+            if (actionable is EventScheduler.ActionBase action){
+                System.Diagnostics.EventLog log = Log;
+                action.SetEventLog(ref log);
             }
-                
 		}
 
 	}
@@ -113,22 +106,16 @@ public class SQLAgent : ServiceBase
         EventScheduler.Scheduler.Filename = SettingsPath;
         EventScheduler.Scheduler.WorkingMode = EventScheduler.SchedulerWorkingMode.Scheduling;
         Log.WriteEntry("Start getting plugin...", System.Diagnostics.EventLogEntryType.Warning);
-        System.Diagnostics.EventLog tmpLog = Log;
-        EventScheduler.Scheduler.GetPlugins(ref tmpLog); 
-        Log = tmpLog;
+        System.Diagnostics.EventLog log = Log;
+        EventScheduler.Scheduler.GetPlugins(ref log);
         Log.WriteEntry("Finished getting plugin...", System.Diagnostics.EventLogEntryType.Warning);
-		EventScheduler.IActionable[] actions = EventScheduler.Scheduler.Actions;
-		SetLog4AllActions(ref actions);
-		actions = EventScheduler.Scheduler.PostActions;
-		SetLog4AllActions(ref actions);
+		SetLog4AllActions(EventScheduler.Scheduler.Actions);
+		SetLog4AllActions(EventScheduler.Scheduler.PostActions);
         try { 
             LoadSettings();
         }
         catch (Exception ex) {
-            ProjectData.SetProjectError(ex);
-            Exception e = ex;
-            Log.WriteEntry("Scheduled Action Error: " + e.StackTrace);
-            ProjectData.ClearProjectError();
+            Log.WriteEntry("Scheduled Action Error: " + ex.StackTrace);
         }
 
 	}
@@ -153,7 +140,6 @@ public class SQLAgent : ServiceBase
 		}
 
 	}
-	// End OnCustomCommand
 
 	protected override void OnShutdown()
 	{
@@ -165,9 +151,7 @@ public class SQLAgent : ServiceBase
 	{
 		EventLog l = new EventLog();
 		l.Source = "SQLAgent";
-		string ServiceName;
-		char[] c = { '=' };
-		if (Operators.CompareString(args[0], "-i", false) == 0)
+		if (args[0] == "-i")
 		{
 			try
 			{
@@ -184,7 +168,7 @@ public class SQLAgent : ServiceBase
 			}
 
 		}
-		else if (Operators.CompareString(args[0], "-u", false) == 0)
+		else if (args[0] == "-u")
 		{
 			ManagedInstallerClass.InstallHelper(new string[] { "/u", Assembly.GetExecutingAssembly().Location });
 		}
@@ -192,13 +176,13 @@ public class SQLAgent : ServiceBase
 		{
 			foreach (string x in args)
 			{
-				string[] opt = x.Split(c);
-				if (Operators.CompareString(opt[0].ToLower(), "-x", false) == 0)
+				string[] opt = x.Split('=');
+				if (opt[0].ToLower() == "-x")
 				{
 					Process MSIExec = new Process();
-					ServiceName = opt[1];
+					string productCode = opt[1];
 					MSIExec.StartInfo.FileName = Environment.GetFolderPath(System.Environment.SpecialFolder.System) + "\\\\msiexec.exe";
-					MSIExec.StartInfo.Arguments = " /x \"" + ServiceName.Replace("\"", "") + "\"";
+					MSIExec.StartInfo.Arguments = " /x \"" + productCode.Replace("\"", "") + "\"";
                     MSIExec.Start();                    
 					return;
 				}

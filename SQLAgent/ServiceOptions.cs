@@ -1,4 +1,3 @@
-using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
 using System;
 using System.ServiceProcess;
@@ -20,31 +19,27 @@ public class ServiceOptions
             ManagementBaseObject aMethod;
             ManagementScope aManagementScope = new ManagementScope(@"root\CIMV2", aConnectionOptions);
             aManagementScope.Connect();
-            ManagementBaseObject inParams;
-            ManagementObject aService = null;
-            aService = new ManagementObject("Win32_Service.Name='" + serviceController.ServiceName + "'" );
+            ManagementObject aService = new ManagementObject("Win32_Service.Name='" + serviceController.ServiceName + "'" );
             aMethod = aService.GetMethodParameters("Change");
             aMethod["DesktopInteract"] = true;
-            inParams = aService.InvokeMethod("Change", aMethod, null);
+            aService.InvokeMethod("Change", aMethod, null);
             if (startService)
                 serviceController.Start();
         }
         catch (Exception e) {
             ResultString = e.ToString();
         }
-        // End Try
         return ResultString;
     }
-    // End InteractWithDesktop function
 
     public static string InteractWithDesktop(string serviceName)
     {
         string ResultString = "";
         try {
             Microsoft.Win32.RegistryKey Regkey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(@"SYSTEM\CurrentControlSet\Services\" + serviceName, true);
-            if ((Regkey != null)) {
-                if ((Regkey.GetValue("Type") != null)) {
-                    Regkey.SetValue("Type", (Conversions.ToInteger(Regkey.GetValue("Type")) | 256));
+            if (Regkey != null) {
+                if (Regkey.GetValue("Type") != null) {
+                    Regkey.SetValue("Type", Conversions.ToInteger(Regkey.GetValue("Type")) | 256);
                     ResultString = "Added Interact with Desktop flag successfully";
                 }
             }
@@ -55,4 +50,3 @@ public class ServiceOptions
         return ResultString;
     }
 }
-// End ServiceOptions Class
