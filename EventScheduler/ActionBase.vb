@@ -9,8 +9,7 @@ Public MustInherit Class ActionBase
         If Not Log Is Nothing Then
             Log.WriteEntry(Message, entryType)
         Else
-            Dim sType As String = entryType.ToString
-            Dim sMessage As String = sType & ": [" & Message & "]"
+            Dim sMessage As String = entryType.ToString & ": [" & Message & "]"
             ' Without a log, Error entries throw and all other types go to debug output only.
             If entryType.CompareTo(System.Diagnostics.EventLogEntryType.Error) = 0 Then Throw New Exception(sMessage)
             System.Diagnostics.Debug.WriteLine(sMessage)

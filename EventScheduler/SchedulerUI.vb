@@ -272,10 +272,10 @@ Public Class SchedulerUI
         Dim sc As Schedule = Scheduler.GetSchedule(lstTasks.SelectedItems(0).Text)
         ' The base date matches dtInterval's MinDate and MaxDate, so the stored seconds show as a
         ' time of day, e.g. 5400 shows 01:30.
-        Dim m As New Date(2000, 1, 1)
+        Dim baseDate As New Date(2000, 1, 1)
         txtName.Text = sc.Name
         dtStartTime.Value = sc.StartTime
-        dtInterval.Value = m.AddTicks(New TimeSpan(0, 0, CInt(sc.Interval)).Ticks)
+        dtInterval.Value = baseDate.AddTicks(New TimeSpan(0, 0, sc.Interval).Ticks)
         dtBeginValidTime.Checked = True
         dtBeginValidTime.Value = sc.BeginValidTime
         dtEndValidTime.Value = sc.EndValidTime

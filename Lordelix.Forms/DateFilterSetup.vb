@@ -6,7 +6,7 @@ Public Class DateFilterSetup
 
     Private m_dateSelectionMode As EDateSelectionMode = EDateSelectionMode.Today
     Private m_endDate As DateTime = DateTime.Now
-    Private m_startDate As DateTime = DateTime.Now.AddDays(-1I)
+    Private m_startDate As DateTime = DateTime.Now.AddDays(-1)
     Private m_foreColor As Color = Color.Black
 
     Public Event DateRangeChanged As DateRangeChangedDelegate
@@ -182,28 +182,28 @@ Public Class DateFilterSetup
                 ed = MaxDate
             Case EDateSelectionMode.Today
                 sd = Date.Today
-                ed = Date.Today.AddDays(1I)
+                ed = Date.Today.AddDays(1)
             Case EDateSelectionMode.Yesterday
-                sd = Date.Today.AddDays(-1I)
+                sd = Date.Today.AddDays(-1)
                 ed = Date.Today
             Case EDateSelectionMode.CurrentWeek
                 ' DayOfWeek counts Sunday as 0, so on Wednesday the 10th this gives Sunday the
                 ' 7th.
-                sd = Date.Today.AddDays(0I - Date.Today.DayOfWeek)
-                ed = Date.Today.AddDays(7I)
+                sd = Date.Today.AddDays(-Date.Today.DayOfWeek)
+                ed = Date.Today.AddDays(7)
             Case EDateSelectionMode.LastWeek
                 ' From the Sunday a week before this week's Sunday, up to but not including this
                 ' week's Sunday.
-                sd = Date.Today.AddDays(0I - Date.Today.DayOfWeek - 7I)
-                ed = Date.Today.AddDays(0I - Date.Today.DayOfWeek)
+                sd = Date.Today.AddDays(-Date.Today.DayOfWeek - 7)
+                ed = Date.Today.AddDays(-Date.Today.DayOfWeek)
             Case EDateSelectionMode.CurrentMonth
                 ' First day of this month: on the 10th, AddDays(-9) gives the 1st.
-                sd = Date.Today.AddDays(0I - Date.Today.Day + 1I)
-                ed = Date.Today.AddDays(1I)
+                sd = Date.Today.AddDays(-Date.Today.Day + 1)
+                ed = Date.Today.AddDays(1)
             Case EDateSelectionMode.LastMonth
                 ' On 15 March this gives 1 February, and the end below is 1 March.
-                sd = Date.Today.AddDays(0I - Date.Today.Day + 1I).AddMonths(-1I)
-                ed = sd.AddMonths(1I)
+                sd = Date.Today.AddDays(-Date.Today.Day + 1).AddMonths(-1)
+                ed = sd.AddMonths(1)
             ' Keeps the stored dates, so SetRange below changes nothing and raises no event.
             Case EDateSelectionMode.Free
         End Select

@@ -175,8 +175,8 @@ Friend Class DrawingHelper
     ''' Floor rounds toward negative infinity: 2.7 gives 2, -2.5 gives -3. NaN, infinities and
     ''' values outside the Int32 range raise OverflowException.
     ''' </summary>
-    Public Shared Function ToInt32([value] As Double) As Integer
-        Dim d As Decimal = New Decimal([value])
+    Public Shared Function ToInt32(value As Double) As Integer
+        Dim d As Decimal = New Decimal(value)
         Return Decimal.ToInt32(Decimal.Floor(d))
     End Function
 End Class
